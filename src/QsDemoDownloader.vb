@@ -16,7 +16,7 @@ Module QsDemoDownloader
     End Function
 
     Sub Main()
-        Dim qsDemoUri As New Uri("http://win.vendor.example/File_download/cd-top18.exe")
+        Dim qsDemoUri As New Uri(My.Settings.QsDemoUri)
         Dim exeFilePath As String
         Dim progressForm As QsDownloadProgress
 

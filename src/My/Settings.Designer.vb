@@ -43,6 +43,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://win.vendor.example/File_download/cd-top18.exe")>  _
+        Public ReadOnly Property QsDemoUri() As String
+            Get
+                Return CType(Me("QsDemoUri"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
