@@ -11,6 +11,7 @@ Module QsDemoDownloader
 
         Dim fileSize As Long = 0
         Long.TryParse(response.Headers.Get("Content-Length"), fileSize)
+        response.Close()
 
         Return fileSize
     End Function
@@ -24,6 +25,8 @@ Module QsDemoDownloader
         'ottengo la dimensione del file
         Dim totalSize As Long = GetTotalSize(qsDemoUri)
         Dim client As New WebClient()
+        Dim downloadResult As ComponentModel.AsyncCompletedEventArgs = Nothing
+        AddHandler client.DownloadFileCompleted, Sub(sender, e) downloadResult = e
 
         'scarico il file in temp
         exeFilePath = IO.Path.Combine(IO.Path.GetTempPath(), "cd-top18.exe")
@@ -34,7 +37,7 @@ Module QsDemoDownloader
         progressForm.Show()
 
         'fino a quando non ha completato il download mantengo l'heartbit
-        While client.IsBusy
+        While downloadResult Is Nothing
             Dim fileInfo As IO.FileInfo = New IO.FileInfo(exeFilePath)
             Dim downloadedSize As Long = fileInfo.Length
             progressForm.UpdateDownloadedSize(downloadedSize)
@@ -46,6 +49,7 @@ Module QsDemoDownloader
 
         'nascondo la progress bar
         progressForm.Close()
+        If downloadResult.Error IsNot Nothing Then Throw downloadResult.Error
 
         'eseguo la versione valutativa
         System.Diagnostics.Process.Start(exeFilePath)
