@@ -13,13 +13,13 @@ Public Class QsDownloadProgress
 
         If sz > 0 Then
             If sz >= 1073741824 Then
-                szD = CDbl(sz / 1073741824)
+                szD = sz / 1073741824
                 convUnit = "GB"
             ElseIf sz >= 1048576 Then
-                szD = CDbl(sz / 1048576)
+                szD = sz / 1048576
                 convUnit = "MB"
             Else
-                szD = CDbl(sz / 1024)
+                szD = sz / 1024
                 convUnit = "KB"
             End If
             convSze = szD.ToString("0.00")
