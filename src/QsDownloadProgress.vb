@@ -7,7 +7,7 @@ Public Class QsDownloadProgress
     Private totalConvSize As String
 
     Private Function ConvertFileSize(ByVal sz As Long) As String
-        Dim convSze As String
+        Dim convSize As String
         Dim convUnit As String
         Dim szD As Double
 
@@ -22,13 +22,13 @@ Public Class QsDownloadProgress
                 szD = sz / 1024
                 convUnit = "KB"
             End If
-            convSze = szD.ToString("0.00")
+            convSize = szD.ToString("0.00")
         Else
-            convSze = "0.00"
+            convSize = "0.00"
             convUnit = "KB"
         End If
 
-        Return convSze & " " & convUnit
+        Return convSize & " " & convUnit
     End Function
 
 
